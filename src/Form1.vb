@@ -26,13 +26,14 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Each list ends up as long as its text box value, e.g. "32" and "3" give 31 drawn points and
-    ''' 3 drawn means. Counts above 255 overflow the Byte counter.
+    ''' Each list ends up as long as its count, e.g. "32" and "3" give 31 drawn points and 3 drawn
+    ''' means. The points take ilosc_ptk, the last count from 0 to 255 that TextBox1 accepted; means
+    ''' counts above 254 overflow the Byte counter.
     ''' </summary>
     Private Sub WypelnijPunktami()
         tab_punktow.Add(New Punkt(0, 0, Color.Blue))
         Dim i As Byte = 1
-        While i < CInt(TextBox1.Text)
+        While i < ilosc_ptk
             tab_punktow.Add(New Punkt(Color.Blue))
             i += 1
         End While
