@@ -27,8 +27,8 @@ Public Class Form1
 
     ''' <summary>
     ''' Each list ends up as long as its count, e.g. "32" and "3" give 31 drawn points and 3 drawn
-    ''' means. The points take ilosc_ptk, the last count from 0 to 255 that TextBox1 accepted; means
-    ''' counts above 254 overflow the Byte counter.
+    ''' means. The points take ilosc_ptk, the last count from 0 to 255 that TextBox1 accepted, and the
+    ''' means ilosc_sr, the last count from 1 to 254 that TextBox2 accepted.
     ''' </summary>
     Private Sub WypelnijPunktami()
         tab_punktow.Add(New Punkt(0, 0, Color.Blue))
@@ -39,8 +39,7 @@ Public Class Form1
         End While
         tab_srednich.Add(New Punkt(Color.Red))
         i = 1
-        ' A string plus 1 is numeric addition here, so "3" + 1 is 4 and the loop adds three means.
-        While i < CInt(TextBox2.Text + 1)
+        While i <= ilosc_sr
             tab_srednich.Add(New Punkt)
             i += 1
         End While
@@ -175,6 +174,7 @@ Public Class Form1
 
         g.DrawString("X", Font, Brushes.Black, w - w / margines, h / 2 + w / margines)
         g.DrawString("Y", Font, Brushes.Black, w / 2 - w / margines, w / margines)
+        g.Dispose()
     End Sub
 
     Private Sub osX(ByVal pilX As Integer, ByVal skokX As Integer)
@@ -191,6 +191,7 @@ Public Class Form1
             g.DrawString("" & i - ilX / 2, Font, Brushes.Black, W * i / ilX, H / 2 + 5)
             i += skokX
         End While
+        g.Dispose()
     End Sub
 
     Private Sub osY(ByVal pilY As Integer, ByVal skokY As Integer)
@@ -208,25 +209,39 @@ Public Class Form1
             g.DrawString("" & -(i - ilY / 2), Font, Brushes.Black, W / 2 + 5, H * i / ilY)
             i += skokY
         End While
+        g.Dispose()
     End Sub
 
     Private Sub Punkt(ByVal x As Single, ByVal y As Single, ByVal c As Color)
         g = Panel1.CreateGraphics()
         InitSkala()
         ' One grid unit is skalaX pixels, e.g. (397 - 10) / 20 = 19.35.
-        g.FillRectangle(New SolidBrush(c), w / 2 + x * skalaX - 2, h / 2 - y * skalaY, 5, 5)
+        Using pedzel As New SolidBrush(c)
+            g.FillRectangle(pedzel, w / 2 + x * skalaX - 2, h / 2 - y * skalaY, 5, 5)
+        End Using
+        g.Dispose()
     End Sub
 
     Private Sub PunktG(ByVal x As Single, ByVal y As Single, ByVal c As Color)
         g = Panel1.CreateGraphics()
         InitSkala()
-        g.FillRectangle(New SolidBrush(c), w / 2 + x * skalaX - 2, h / 2 - y * skalaY, 10, 10)
+        Using pedzel As New SolidBrush(c)
+            g.FillRectangle(pedzel, w / 2 + x * skalaX - 2, h / 2 - y * skalaY, 10, 10)
+        End Using
+        g.Dispose()
     End Sub
 
     Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox1.TextChanged
         Dim liczba As Integer
         If Integer.TryParse(TextBox1.Text, liczba) AndAlso liczba >= 0 AndAlso liczba <= 255 Then
             ilosc_ptk = CInt(liczba)
+        End If
+    End Sub
+
+    Private Sub TextBox2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox2.TextChanged
+        Dim liczba As Integer
+        If Integer.TryParse(TextBox2.Text, liczba) AndAlso liczba >= 1 AndAlso liczba <= 254 Then
+            ilosc_sr = CInt(liczba)
         End If
     End Sub
 

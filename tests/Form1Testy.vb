@@ -58,8 +58,10 @@ Public Class Form1Testy
     Public Sub Reset_PoOdrzuconejIlosciBierzeOstatniaPoprawna()
         Dim f As Form1 = NoweOkno("5", "2")
         f.Controls("TextBox1").Text = "ab"
+        f.Controls("TextBox2").Text = "0"
         Kliknij(f, "Btn_reset")
         Assert.Equal(5, Lista(f, "tab_punktow").Count)
+        Assert.Equal(3, Lista(f, "tab_srednich").Count)
         f.Close()
     End Sub
 
