@@ -14,12 +14,10 @@ Public Class Punkt
     ''' </summary>
     Public Sub New()
         Dim r As New Random
-        Dim kol As Color = New Color
-        kol = Color.FromArgb(r.Next(255), r.Next(255), r.Next(255))
+        c = Color.FromArgb(r.Next(255), r.Next(255), r.Next(255))
         ' The upper bound is exclusive, so coordinates run from -9 to 8.
         x = r.Next(-9, 9)
         y = r.Next(-9, 9)
-        c = kol
         System.Threading.Thread.Sleep(10)
     End Sub
 
