@@ -47,7 +47,7 @@ Public Class Form1
 
     Private Sub rysujPunkty()
         Dim i As Byte
-        Dim p As New Punkt
+        Dim p As Punkt
         i = 1
         While i < tab_punktow.Count
             p = tab_punktow.Item(i)
@@ -75,8 +75,8 @@ Public Class Form1
     ''' previous step.
     ''' </summary>
     Private Sub Btn_kolejnyKrok_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_kolejnyKrok.Click
-        Dim s As New Punkt
-        Dim p As New Punkt
+        Dim s As Punkt
+        Dim p As Punkt
         Dim i As Byte = 1
         While i < tab_punktow.Count
             p = tab_punktow.Item(i)
@@ -99,9 +99,8 @@ Public Class Form1
     ''' </summary>
     Function najblizszaGrupa(ByRef p As Punkt) As Punkt
         Dim d As Double = 100000
-        Dim najblizsza As New Punkt
-        Dim s As New Punkt
-        najblizsza = tab_srednich.Item(1)
+        Dim najblizsza As Punkt = tab_srednich.Item(1)
+        Dim s As Punkt
         Dim i As Integer = 1
         While i < tab_srednich.Count
             s = tab_srednich.Item(i)
@@ -121,7 +120,7 @@ Public Class Form1
     ''' </summary>
     Private Sub przesunGrupe(ByRef s As Punkt)
         Dim sum_x, sum_y, i As Integer
-        Dim p As New Punkt
+        Dim p As Punkt
         Dim dziana As Integer = 1
         While dziana < tab_punktow.Count
             p = tab_punktow.Item(dziana)
