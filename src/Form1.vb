@@ -233,14 +233,14 @@ Public Class Form1
     Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox1.TextChanged
         Dim liczba As Integer
         If Integer.TryParse(TextBox1.Text, liczba) AndAlso liczba >= 0 AndAlso liczba <= 255 Then
-            ilosc_ptk = CInt(liczba)
+            ilosc_ptk = liczba
         End If
     End Sub
 
     Private Sub TextBox2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox2.TextChanged
         Dim liczba As Integer
         If Integer.TryParse(TextBox2.Text, liczba) AndAlso liczba >= 1 AndAlso liczba <= 254 Then
-            ilosc_sr = CInt(liczba)
+            ilosc_sr = liczba
         End If
     End Sub
 
