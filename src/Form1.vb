@@ -119,23 +119,23 @@ Public Class Form1
     ''' no points stays where it is.
     ''' </summary>
     Private Sub przesunGrupe(ByRef s As Punkt)
-        Dim sum_x, sum_y, i As Integer
+        Dim sum_x, sum_y, ilosc As Integer
         Dim p As Punkt
-        Dim dziana As Integer = 1
-        While dziana < tab_punktow.Count
-            p = tab_punktow.Item(dziana)
+        Dim i As Integer = 1
+        While i < tab_punktow.Count
+            p = tab_punktow.Item(i)
             If p.c = s.c Then
                 sum_x += p.x
                 sum_y += p.y
-                i += 1
+                ilosc += 1
             End If
-            dziana += 1
+            i += 1
         End While
-        If i <> 0 Then
+        If ilosc <> 0 Then
             ' Assigning to Integer rounds half to even: a sum of 5 over 2 points gives 2, a sum of
             ' 7 gives 4.
-            s.x = sum_x / i
-            s.y = sum_y / i
+            s.x = sum_x / ilosc
+            s.y = sum_y / ilosc
         End If
     End Sub
 
